@@ -204,12 +204,8 @@ Namespace ASP
             panel.ID = "MainPanel"
             Dim image As System.Web.UI.WebControls.Image
             Dim parser As System.Web.UI.IParserAccessor
-            Dim size As System.Web.UI.WebControls.Unit = New System.Web.UI.WebControls.Unit(100.0R, System.Web.UI.WebControls.UnitType.Percentage)
-            panel.Width = size
-            ' Unit is a value type, so reassigning size for the height leaves the width already
-            ' set.
-            size = New System.Web.UI.WebControls.Unit(100.0R, System.Web.UI.WebControls.UnitType.Percentage)
-            panel.Height = size
+            panel.Width = New System.Web.UI.WebControls.Unit(100.0R, System.Web.UI.WebControls.UnitType.Percentage)
+            panel.Height = New System.Web.UI.WebControls.Unit(100.0R, System.Web.UI.WebControls.UnitType.Percentage)
             panel.CssClass = "mainPanel"
             parser = panel
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "                <div id=""innerPageContainer"" class=""innerPageContainer"" style=""overflow: visible;"">" & vbCrLf & "                    <div id=""paddingContainer"" class=""paddingContainer"">" & vbCrLf & "                        <div class=""title"">" & vbCrLf & "                            "))
