@@ -46,8 +46,7 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function BuildTitle() As System.Web.UI.HtmlControls.HtmlTitle
-            Dim title As System.Web.UI.HtmlControls.HtmlTitle = New System.Web.UI.HtmlControls.HtmlTitle()
-            Return title
+            Return New System.Web.UI.HtmlControls.HtmlTitle()
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -131,9 +130,8 @@ Namespace ASP
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
-        Private Sub BuildUserNameUpdatedControls(ByVal __ctrl As Telerik.Web.UI.AjaxUpdatedControlsCollection)
-            Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = BuildUserNameUpdatedControl()
-            __ctrl.Add(updatedControl)
+        Private Sub BuildUserNameUpdatedControls(ByVal updatedControls As Telerik.Web.UI.AjaxUpdatedControlsCollection)
+            updatedControls.Add(BuildUserNameUpdatedControl())
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -153,9 +151,8 @@ Namespace ASP
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
-        Private Sub BuildEventLogPrivUserNameUpdatedControls(ByVal __ctrl As Telerik.Web.UI.AjaxUpdatedControlsCollection)
-            Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = BuildEventLogPrivUserNameUpdatedControl()
-            __ctrl.Add(updatedControl)
+        Private Sub BuildEventLogPrivUserNameUpdatedControls(ByVal updatedControls As Telerik.Web.UI.AjaxUpdatedControlsCollection)
+            updatedControls.Add(BuildEventLogPrivUserNameUpdatedControl())
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -167,11 +164,9 @@ Namespace ASP
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
-        Private Sub BuildAjaxSettings(ByVal __ctrl As Telerik.Web.UI.AjaxSettingsCollection)
-            Dim userNameSetting As Telerik.Web.UI.AjaxSetting = BuildUserNameSetting()
-            __ctrl.Add(userNameSetting)
-            Dim eventLogSetting As Telerik.Web.UI.AjaxSetting = BuildEventLogPrivUserNameSetting()
-            __ctrl.Add(eventLogSetting)
+        Private Sub BuildAjaxSettings(ByVal ajaxSettings As Telerik.Web.UI.AjaxSettingsCollection)
+            ajaxSettings.Add(BuildUserNameSetting())
+            ajaxSettings.Add(BuildEventLogPrivUserNameSetting())
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
